@@ -22,8 +22,7 @@ Public Class CheckPermForm
         Try
             With FolderBrowserDialog1
                 .RootFolder = Environment.SpecialFolder.MyComputer
-                .ShowDialog()
-                tb_StartingDir.Text = .SelectedPath
+                If .ShowDialog() = DialogResult.OK Then tb_StartingDir.Text = .SelectedPath
             End With
         Catch ex As Exception
         End Try
@@ -64,7 +63,7 @@ Public Class CheckPermForm
                 ' Try to lookup group and dispay members if group
                 prefix = "  "
                 ' Keeps the part after the backslash, so "DOMAIN\Sales" is looked up as "Sales".
-                getgroup(System.IO.Path.GetFileNameWithoutExtension(FSAR.IdentityReference.Value))
+                getgroup(Mid(FSAR.IdentityReference.Value, InStrRev(FSAR.IdentityReference.Value, "\") + 1))
                 txtResults.Text &= vbCrLf
             Next
             txtResults.Text &= tb_StartingDir.Text & vbCrLf
@@ -110,11 +109,11 @@ Public Class CheckPermForm
                     End If
                 End If
                 If oADUser.SchemaClassName = "group" Then
-                    prefix &= "  "
                     ' Name is the "CN=..." part, and Remove(0, 3) drops "CN=". Domain Users is not
                     ' expanded.
                     If oADUser.Name.Remove(0, 3) = "Domain Users" Then
                     Else
+                        prefix &= "  "
                         getgroup(oADUser.Name.Remove(0, 3))
                     End If
                 End If
@@ -147,7 +146,7 @@ Public Class CheckPermForm
                 Application.DoEvents()
                 If running = False Then Exit Try
                 FSAR = AR
-                uname = System.IO.Path.GetFileNameWithoutExtension(FSAR.IdentityReference.Value)
+                uname = Mid(FSAR.IdentityReference.Value, InStrRev(FSAR.IdentityReference.Value, "\") + 1)
                 uperm = ""
                 up = IIf(FSAR.AccessControlType = AccessControlType.Allow, "Allow", "Deny")
                 If FSAR.FileSystemRights = (FSAR.FileSystemRights Or FileSystemRights.FullControl) Then uperm &= "*FullControl*"
@@ -199,8 +198,7 @@ Public Class CheckPermForm
             Dim gEntry As DirectoryEntry = New DirectoryEntry("LDAP://" & System.Environment.UserDomainName)
             With gSearcher
                 .SearchRoot = gEntry
-                ' Unlike getgroup, this matches only the CN, not samaccountname.
-                .Filter = "(&(ObjectClass=Group)(CN=" & EscapeLdap(pgroup) & "))"
+                .Filter = "(|(&(ObjectClass=Group)(CN=" & EscapeLdap(pgroup) & "))(&(ObjectClass=Group)(samaccountname=" & EscapeLdap(pgroup) & ")))"
             End With
             Dim oMembers As Object = gSearcher.FindOne.GetDirectoryEntry().Invoke("Members", Nothing)
             For Each oMember As Object In oMembers
@@ -218,9 +216,9 @@ Public Class CheckPermForm
 
                 End If
                 If oADUser.SchemaClassName = "group" Then
-                    prefix &= "  "
                     If oADUser.Name.Remove(0, 3) = "Domain Users" Then
                     Else
+                        prefix &= "  "
                         getgroup2(oADUser.Name.Remove(0, 3))
                     End If
                 End If
@@ -249,7 +247,7 @@ Public Class CheckPermForm
         txtResults.Clear()
         lb_Status.Text = "Working..."
         Traverse2(tb_StartingDir.Text)
-        lb_Status.Text = "Done!"
+        If lb_Status.Text <> "Error." Then lb_Status.Text = "Done!"
         If running = False Then lb_Status.Text = "Canceled"
         running = False
         Processing()
@@ -279,7 +277,7 @@ Public Class CheckPermForm
                 FSAR = AR
                 ' Compares only the name after the domain, ignoring case. The same name in another
                 ' domain also matches.
-                If System.IO.Path.GetFileNameWithoutExtension(FSAR.IdentityReference.Value).ToUpper = tb_user.Text.ToUpper() Then
+                If Mid(FSAR.IdentityReference.Value, InStrRev(FSAR.IdentityReference.Value, "\") + 1).ToUpper = tb_user.Text.ToUpper() Then
                     allowed = False
                     If FSAR.FileSystemRights = (FSAR.FileSystemRights Or FileSystemRights.FullControl) Then
                         If FullControl.Checked And _
@@ -313,7 +311,7 @@ Public Class CheckPermForm
             Next
 
             ' If listing fails, for example on access denied, the catch below ends only this
-            ' branch of the scan.
+            ' branch of the scan, or shows "Error." for the starting directory.
             For Each d As String In Directory.GetDirectories(p)
                 Application.DoEvents()
                 If running = False Then Exit Sub
@@ -321,6 +319,7 @@ Public Class CheckPermForm
             Next
 
         Catch ex As Exception
+            If p = tb_StartingDir.Text Or p = tb_StartingDir.Text & "\" Then lb_Status.Text = "Error."
         End Try
     End Sub
 
