@@ -42,7 +42,7 @@ Public Class CheckPermForm
             ' Reads explicit and inherited rules, with identities as DOMAIN\name accounts.
             Dim dSecurity As DirectorySecurity = dInfo.GetAccessControl()
             Dim rules As AuthorizationRuleCollection = dSecurity.GetAccessRules(True, True, _
-                System.Type.GetType("System.Security.Principal.NTAccount"))
+                GetType(System.Security.Principal.NTAccount))
             Dim FSAR As FileSystemAccessRule
             For Each AR As AccessRule In rules
                 Application.DoEvents()
@@ -140,7 +140,7 @@ Public Class CheckPermForm
             Dim dInfo As New DirectoryInfo(tb_StartingDir.Text)
             Dim dSecurity As DirectorySecurity = dInfo.GetAccessControl()
             Dim rules As AuthorizationRuleCollection = dSecurity.GetAccessRules(True, True, _
-                System.Type.GetType("System.Security.Principal.NTAccount"))
+                GetType(System.Security.Principal.NTAccount))
             Dim FSAR As FileSystemAccessRule
             For Each AR As AccessRule In rules
                 Application.DoEvents()
@@ -268,7 +268,7 @@ Public Class CheckPermForm
             Dim dInfo As New DirectoryInfo(p)
             Dim dSecurity As DirectorySecurity = dInfo.GetAccessControl()
             Dim rules As AuthorizationRuleCollection = dSecurity.GetAccessRules(True, True, _
-                System.Type.GetType("System.Security.Principal.NTAccount"))
+                GetType(System.Security.Principal.NTAccount))
             Dim FSAR As FileSystemAccessRule
             Dim allowed As Boolean
             For Each AR As AccessRule In rules
