@@ -211,7 +211,7 @@ Public Class CheckPermForm
                     ' only use enabled users
                     If Not (CBool(oADUser.Properties("userAccountControl")(0) And 2)) Then
                         ReDim Preserve Uary(UBound(Uary) + 1)
-                        Uary(UBound(Uary)) = CType(oADUser.Properties("samaccountname")(0), String)
+                        Uary(UBound(Uary)) = oADUser.Properties("samaccountname")(0)
                     End If
 
                 End If
